@@ -61,6 +61,7 @@ Public Class CaldanexCydavo
     System.Net.WebRequest.Create(URL)
             Dim Res As System.Net.WebResponse = _
     Req.GetResponse()
+            Res.Close()
         Catch ex As Exception
             Return False
         End Try
