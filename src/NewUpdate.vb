@@ -42,6 +42,7 @@ Public Class NewUpdate
                     Label4.Text = result + " KB"
                 End If
             End If
+            resp.Close()
 
         Catch ex As Exception
             Dim E_01 As String = ex.Message
