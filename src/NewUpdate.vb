@@ -24,8 +24,8 @@ Public Class NewUpdate
                 length = CStr(ContentLength)
 
                 If ContentLength >= 1073741824 Then
-                    Dim sizeMB As Double = ContentLength / (1024 * 1024 * 1024)
-                    Dim result As String = sizeMB.ToString("0.00")
+                    Dim sizeGB As Double = ContentLength / (1024 * 1024 * 1024)
+                    Dim result As String = sizeGB.ToString("0.00")
 
                     Label4.Text = result + " GB"
 
