@@ -18,10 +18,8 @@ Public Class NewUpdate
             req.Method = "HEAD"
             Dim resp As System.Net.WebResponse = req.GetResponse()
             Dim ContentLength As Long = 0
-            Dim length As String
             ' If the header is missing or not a number, or the request throws, Label4 keeps "---".
             If Long.TryParse(resp.Headers.Get("Content-Length"), ContentLength) Then
-                length = CStr(ContentLength)
 
                 If ContentLength >= 1073741824 Then
                     Dim sizeGB As Double = ContentLength / (1024 * 1024 * 1024)
