@@ -43,7 +43,6 @@ Public Class NewUpdate
             resp.Close()
 
         Catch ex As Exception
-            Dim E_01 As String = ex.Message
         End Try
 
     End Sub
@@ -82,7 +81,6 @@ Public Class NewUpdate
 
             End Select
         Catch ex As Exception
-            Dim e_01 As String = ex.Message
         End Try
     End Sub
 
