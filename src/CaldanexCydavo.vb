@@ -6,7 +6,7 @@ Module MAINM
 
     Friend netIniFile As UpdateI
     Private CaldanexLoading As New SingleDownloader
-    Friend INIUTFILE As String = Environment.GetFolderPath(System.Environment.SpecialFolder.Cookies).ToString & ("\") & "Caldanex.ini"
+    Friend INIUTFILE As String = Environment.GetFolderPath(System.Environment.SpecialFolder.Cookies) & ("\") & "Caldanex.ini"
     Friend APPATH As String = Application.StartupPath
 
     Public Function ConvertToArabicNumerals(ByVal input As String) As String
